@@ -1,0 +1,10 @@
+Public Class About
+
+    ''' <summary>
+    ''' The Close button is the only control on the form that handles an event.
+    ''' </summary>
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Me.Close()
+    End Sub
+
+End Class

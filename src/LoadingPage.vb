@@ -1,0 +1,6 @@
+''' <summary>
+''' Splash form; its labels and layout are set in the designer.
+''' </summary>
+Public Class LoadingPage
+
+End Class
