@@ -17,7 +17,7 @@ Partial Public Class UserDefinedSeq
 
     Private Sub ModifyUserDefinedSeq_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         SaveRequire = 1
-        IgnoreInterupt = 1
+        U1816x_SFP.IgnoreInterupt = 1
         counterActual = 0
         ' Without this clear, reopening the form would append the same units a second time.
         list1.Clear()
