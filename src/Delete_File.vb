@@ -4,8 +4,7 @@ Public Class Delete_File
 
     Private Sub Delete_File_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
-        ' Lists FileInfo objects. deleteFile joins the selected item's text onto this folder, so
-        ' that text must be a bare file name.
+        ' Lists FileInfo objects. deleteFile joins the selected file's bare name onto this folder.
         If (Directory.Exists(Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\Agilent U1816x\Sequence")) Then
             'Get the files in the directory
 
@@ -29,7 +28,7 @@ Public Class Delete_File
             ' Button2 makes No the default, so pressing Enter does not delete.
             Dim result As DialogResult = MessageBox.Show("Are you sure you want to delete '" & ListBox1.SelectedItem.ToString & "' ?", "", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2)
             If result = DialogResult.Yes Then
-                deleteFile(ListBox1.SelectedItem.ToString)
+                deleteFile(ListBox1.SelectedItem.Name)
                 ' The list is rebuilt from disk, so it shows what is really left in the folder.
                 ListBox1.Items.Clear()
                 Dim di As New IO.DirectoryInfo(Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\Agilent U1816x\Sequence")

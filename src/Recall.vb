@@ -39,7 +39,7 @@ Public Class Recall
         If FormClose = 1 Then
             ' The dialog must be shown with a UserDefinedSeq as its owner.
             Dim ClsUserDefined As UserDefinedSeq = Me.Owner
-            ClsUserDefined.Recall(ListBox1.SelectedItem.ToString)
+            ClsUserDefined.Recall(ListBox1.SelectedItem.Name)
 
         End If
     End Sub
