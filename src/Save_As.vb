@@ -31,13 +31,13 @@ Public Class Save_As
 
             ' Choosing No leaves the dialog open so the name can be changed.
             If r = Windows.Forms.DialogResult.Yes Then
-                UserDefinedSeq.SaveAs(sTemp(0))
+                CObj(Owner).SaveAs(sTemp(0))
                 Me.Close()
             ElseIf (r = Windows.Forms.DialogResult.No) Then
 
             End If
         Else
-            UserDefinedSeq.SaveAs(sTemp(0))
+            CObj(Owner).SaveAs(sTemp(0))
             Me.Close()
         End If
     End Sub
