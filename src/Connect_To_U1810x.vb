@@ -88,7 +88,7 @@ Public Class Connect_To_U1810x
 
                 ' display connected switches
                 s_input_model = "LIST "
-                If InStr(1, UCase(Trim(Setup.Command_Input)), s_input_model) = 1 Then
+                If InStr(1, UCase(Trim(Setup.Command_Input)) & " ", s_input_model) = 1 Then
                     find_model_stat = False
 
                     triggered_found = False
