@@ -24,9 +24,9 @@ Partial Public Class UserDefinedSeq
                 ' Lines are written row by row, and within a row left to right, so the file order
                 ' follows the grid sequence.
                 For i = 0 To DataGridView1.RowCount - 1
-                    ' Grid columns 1 to 6 pair up per switch: odd columns send state 1 and even
-                    ' columns state 2 to the switch named in ListView1 header 2, 3 or 4. The first
-                    ' and last grid columns are never exported.
+                    ' Grid columns 1 to 8 pair up per switch: odd columns send state 1 and even
+                    ' columns state 2 to the switch named in ListView1 header 2, 3, 4 or 5. The
+                    ' first and last grid columns are never exported.
                     For j = 1 To DataGridView1.ColumnCount - 2
 
                         If j = 1 Then
@@ -47,6 +47,12 @@ Partial Public Class UserDefinedSeq
                         ElseIf j = 6 Then
                             StrVisaState = "2"
                             StrVisaName = ListView1.Columns(4).Text
+                        ElseIf j = 7 Then
+                            StrVisaState = "1"
+                            StrVisaName = ListView1.Columns(5).Text
+                        ElseIf j = 8 Then
+                            StrVisaState = "2"
+                            StrVisaName = ListView1.Columns(5).Text
                         End If
 
                         str = CStr(DataGridView1.Rows(i).Cells(j).Value)

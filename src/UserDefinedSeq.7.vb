@@ -537,6 +537,9 @@ Partial Public Class UserDefinedSeq
                             ElseIf k = 4 Then
                                 Table2.Columns.RemoveAt(5)
                                 Table2.Columns.RemoveAt(5)
+                            ElseIf k = 5 Then
+                                Table2.Columns.RemoveAt(7)
+                                Table2.Columns.RemoveAt(7)
                             End If
 
                             RearrangeTable()
@@ -597,6 +600,9 @@ Partial Public Class UserDefinedSeq
                             ElseIf k = 4 Then
                                 Table2.Columns(5).DefaultCellStyle.BackColor = Color.LightBlue
                                 Table2.Columns(6).DefaultCellStyle.BackColor = Color.LightBlue
+                            ElseIf k = 5 Then
+                                Table2.Columns(7).DefaultCellStyle.BackColor = Color.LightBlue
+                                Table2.Columns(8).DefaultCellStyle.BackColor = Color.LightBlue
                             End If
                             k = k + 1
                         ElseIf dlgResult = DialogResult.Yes Then
