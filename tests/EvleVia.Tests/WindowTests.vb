@@ -1,4 +1,4 @@
-Public Class ConnectionWindowTests
+Public Class WindowTests
 
     <Fact>
     Public Sub ChoosingTheModeSetsTheOkCaption()
@@ -16,6 +16,14 @@ Public Class ConnectionWindowTests
         about.Show()
         about.Button1.PerformClick()
         Assert.True(about.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub LoadingPageShowsAndClosesAsTheScansUseIt()
+        Global.EvleVia.My.MyProject.Forms.LoadingPage.Show()
+        Assert.True(Global.EvleVia.My.MyProject.Forms.LoadingPage.Visible)
+        Global.EvleVia.My.MyProject.Forms.LoadingPage.Close()
+        Assert.False(Global.EvleVia.My.MyProject.Forms.LoadingPage.Visible)
     End Sub
 
 End Class
