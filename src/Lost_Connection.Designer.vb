@@ -46,7 +46,7 @@ Partial Class Lost_Connection
         Me.Label2.Name = "Label2"
         Me.Label2.Size = New System.Drawing.Size(200, 13)
         Me.Label2.TabIndex = 1
-        Me.Label2.Text = "Swap in a connected unit, remove the unit from the sequence, or keep it:"
+        Me.Label2.Text = "Swap in a connected unit:"
         '
         'ListBox1
         '
