@@ -138,10 +138,10 @@ Public Class Connect_To_U1810x
                     If Asc(Mid(Setup.AutoMode_HID, idx_begin + 5, 1)) <> Asc(" ") Then
                         Setup.AutoMode_HID = Replace(Setup.AutoMode_HID, "S/N:", "S/N: ")
                     End If
-                    ' The identifier must contain "(" after its first character. Otherwise Mid
-                    ' gets a start of 0 or less and throws, and the Catch writes "Syntax error!".
+                    ' A bare product name, for a unit without a serial number, has no "(". A "("
+                    ' as the first character makes Mid throw, and the Catch writes "Syntax error!".
                     idx_begin = InStr(Setup.AutoMode_HID, "(")
-                    If Asc(Mid(Setup.AutoMode_HID, idx_begin - 1, 1)) <> Asc(" ") Then
+                    If idx_begin <> 0 AndAlso Asc(Mid(Setup.AutoMode_HID, idx_begin - 1, 1)) <> Asc(" ") Then
                         Setup.AutoMode_HID = Replace(Setup.AutoMode_HID, "(", " (")
                     End If
 
@@ -226,7 +226,7 @@ Public Class Connect_To_U1810x
 
         Dim HIDName As New String(" ", 64)
         Dim SerialNum As New String(" ", 64)
-        Dim id_temp As New String(" ", 10)
+        Dim id_temp As New String(" ", 64)
 
         Dim local_usb_model_sn As String
         If hidGetItemCount() <> 0 Then
