@@ -81,10 +81,11 @@ Public Class Firmware_Revision
         Dim DeviceString As String = New String(" ", 64)
         Dim SerialNumberString As String = New String(" ", 64)
 
+        Data_Array = ""
         For i = 0 To hidGetItemCount() - 1
             DeviceHandle = hidGetItem(i)
             hidGetProductName(DeviceHandle, DeviceString, 64)
-            hidGetSerialNumber(DeviceHandle, SerialNumberString, 10)
+            hidGetSerialNumber(DeviceHandle, SerialNumberString, 64)
             Me.LabelPN.Visible = True
             LabelPN.Text = DeviceString
             If (hidGetVendorID(DeviceHandle) = VID_OLD Or hidGetVendorID(DeviceHandle) = VID_NEW) And hidGetProductID(DeviceHandle) = PID Then

@@ -28,12 +28,12 @@ Public Class UnitDialogTests
 
     <Fact>
     Public Sub FirmwareRevisionListsEachListedModelsRevision()
-        ConnectUnits("U1816A, MY001, 2A8D, A018, 1.02", "U1817A, MY002, 2A8D, A018, 2.00", "U1816F, MY003, 957, A018, 1.05")
+        ConnectUnits("U1816A, MY001, 2A8D, A018, 1.02", "U1817A, MY002, 2A8D, A018, 2.00", "U1816F, MY5400103456, 957, A018, 1.05")
         Using window As Connect_To_U1810x = ConnectedWindow()
             Using view As New Firmware_Revision
                 view.Show()
                 Dim rows = view.Panel1.Controls.OfType(Of Label)().Skip(1).Select(Function(cell) cell.Text.TrimEnd(ControlChars.NullChar))
-                Assert.Equal({"S/N: MY001 : ", "1.02", "S/N: MY003 : ", "1.05"}, rows)
+                Assert.Equal({"S/N: MY001 : ", "1.02", "S/N: MY5400103456 : ", "1.05"}, rows)
             End Using
             DisconnectFromHID()
         End Using
