@@ -207,9 +207,10 @@ Public Class CycleCount
             ' 3,000,000 ticks is 300 ms, which is the timeout.
             err = 100 * 0.000001 * Math.Abs(endStamp - start)  'Convert ticks to ms
             If err > 300 Then    'Timeout at 300ms
-                ' A timeout sets the same flag as a reply, so callers cannot tell the two apart.
-                ' After a timeout, Setup.Data_Array is not refreshed by this routine.
+                ' A timeout sets the same flag as a reply and leaves Setup.Data_Array empty, so
+                ' no earlier reply is taken for this one.
                 Setup.Data_Rd_Successful = True
+                Setup.Data_Array = ""
 
             End If
 
@@ -268,7 +269,7 @@ Public Class CycleCount
                                 Wait_For_Result()
                                 ' The loop stops at the first match, so duplicate display texts
                                 ' resolve to the earliest enumerated unit.
-                                Exit Sub
+                                Exit For
                             End If
 
                         End If
@@ -281,6 +282,8 @@ Public Class CycleCount
                 End If
 
             Next
+            LabelPN.Visible = False
+            LabelSN.Visible = False
             Exit Sub
         End If
 
@@ -350,6 +353,8 @@ Public Class CycleCount
                 End If
 
             Next
+            LabelPN.Visible = False
+            LabelSN.Visible = False
         End If
         ' This value is returned whether or not a unit matched. Callers must check Found before
         ' trusting it.

@@ -256,9 +256,11 @@ Partial Public Class UserDefinedSeq
             temp2 = Now.Ticks
             ' Ticks are 100 ns, so 0.0001 * ticks is milliseconds. The wait gives up after 300 ms
             ' (3,000,000 ticks). On timeout the flag is forced to True, so it is always True on
-            ' return and does not show whether a result arrived.
+            ' return and does not show whether a result arrived; Data_Array is emptied, so no
+            ' earlier reply is read as this one.
             If (0.0001 * Math.Abs(temp2 - temp1) > 300) Then
                 Setup.Data_Rd_Successful = True
+                Setup.Data_Array = ""
             End If
         Loop
     End Sub

@@ -23,6 +23,11 @@ Public Class UnitDialogTests
                 Assert.False(view.GroupBox3.Visible)
             End Using
             DisconnectFromHID()
+            ' Units that give no answer show no counts, not the last reply.
+            Using view As New DisplayCycleCount
+                view.Show()
+                Assert.Equal(0, view.ListView1.Items.Count)
+            End Using
         End Using
     End Sub
 
