@@ -363,6 +363,7 @@ Public Class U1816x_SFP
 
         If Simulation = False Then
             If IgnoreInterupt = 0 Then
+                IgnoreInterupt = 1
                 LoadingPage.Show()
                 Me.Enabled = False
 
@@ -371,6 +372,7 @@ Public Class U1816x_SFP
 
                 LoadingPage.Close()
                 Me.Enabled = True
+                IgnoreInterupt = 0
                 Me.Activate()
             End If
         End If
@@ -647,14 +649,17 @@ Public Class U1816x_SFP
 
     End Sub
     ''' <summary>
-    ''' Rescans with IgnoreInterupt raised so that its own scan does not trigger OnChanged.
+    ''' Rescans with IgnoreInterupt raised so that its own scan does not trigger OnChanged. The
+    ''' form is disabled meanwhile, as in OnChanged.
     ''' </summary>
     Public Sub PageRefresh()
         LoadingPage.Show()
 
         IgnoreInterupt = 1
+        Me.Enabled = False
         DisplayDevices()
         UpdateStatus()
+        Me.Enabled = True
         IgnoreInterupt = 0
 
         LoadingPage.Close()
