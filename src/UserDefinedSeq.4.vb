@@ -353,7 +353,8 @@ Partial Public Class UserDefinedSeq
             DataGridView1.Columns(5).Width = width / 2
             DataGridView1.Columns(6).Width = width / 2 + 1
             DataGridView1.Columns(7).Width = width / 2 + 0.5
-            DataGridView1.Columns(8).Width = width - 32
+            DataGridView1.Columns(8).Width = width / 2 + 1
+            DataGridView1.Columns(9).Width = width - 32
         End If
     End Sub
 

@@ -3,13 +3,16 @@ Partial Public Class UserDefinedSeq
 
 
     Private Sub Run_Stop_toggle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Run_Stop_toggle.Click 'RUN/PAUSE toggle button
-        ' The warning does not cancel the run.
-        If Me.Repeat_TxtBox.Text = "0" Then
+        ' A repeat count of 0, or text that is no number, cancels the run after the warning.
+        If Val(Me.Repeat_TxtBox.Text) = 0 And Me.Repeat_TxtBox.Text <> "" Then
             MessageBox.Show("Number of Loop cannot be 0 .", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Run_Stop_toggle.Checked = False
+            Exit Sub
         End If
 
         ' Checked means Run was pressed. Unchecking during a run enters this handler again, and
-        ' that call only sets the state to 0, so the running loop pauses at its next row.
+        ' that call only sets the state to 0, so the running loop pauses at its next row. Run
+        ' pressed again before the loop sees the pause sets it back to 1, and the loop goes on.
         If Run_Stop_toggle.Checked = True Then
             Disable_Btn()
             run_pause_stop = 1
@@ -18,7 +21,7 @@ Partial Public Class UserDefinedSeq
             run_pause_stop = 0
         End If
 
-        If run_pause_stop = 1 Then
+        If run_pause_stop = 1 And running = 0 Then
             PauseCheck = 0
             running = 1
             If Simulation = False Then
@@ -29,14 +32,12 @@ Partial Public Class UserDefinedSeq
             Dim startRow, totrow, totcol, totcol2, ComPort, j, m, n, i As Integer
             Dim Switchvalue As String
             Dim Loop_value, loop1, loop2 As Integer
-            ' Empty text or "1" means one pass. Other text is converted implicitly, so text that
-            ' is not a number throws. With "0" the loop body never runs and the status still ends
-            ' as Done.
+            ' Empty text or "1" means one pass. Other text gives the number it starts with.
             If Me.Repeat_TxtBox.Text = "" Or Me.Repeat_TxtBox.Text = "1" Then
                 loop_value = 1
             Else
 
-                loop_value = Me.Repeat_TxtBox.Text
+                loop_value = Val(Me.Repeat_TxtBox.Text)
             End If
             ' A fresh run starts at whichever row is selected, not necessarily the first.
             startRow = DataGridView1.CurrentRow.Index

@@ -68,8 +68,10 @@ Partial Public Class UserDefinedSeq
 
         Dim tx As TextBox = TryCast(e.Control, TextBox)
         If DataGridView1.CurrentCell.ColumnIndex = tempCheck Then
-            ' Attached only when editing the numeric column. The key handler checks the column
-            ' again, since this TextBox may still be subscribed while other columns are edited.
+            ' Attached only when editing the numeric column, once: the grid reuses this TextBox.
+            ' The key handler checks the column again, since this TextBox may still be subscribed
+            ' while other columns are edited.
+            RemoveHandler tx.KeyPress, AddressOf tx_KeyPress
             AddHandler tx.KeyPress, AddressOf tx_KeyPress
         End If
 
