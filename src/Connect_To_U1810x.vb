@@ -201,7 +201,7 @@ Public Class Connect_To_U1810x
             Setup.Data_Array = ""
             ' Index 0 of BufferIn is not copied. The 64 bytes at indexes 1 to 64 are copied, so
             ' BufferIn needs at least 65 elements.
-            For i = 1 To 64
+            For i = 1 To Setup.BufferInSize
                 Setup.Data_Array = Setup.Data_Array & Chr(Setup.BufferIn(i))
             Next
             Me.lbl_update.Text = Setup.Data_Array
@@ -303,7 +303,6 @@ loop_exit:
     Private Sub Wait_For_Result()
         Dim t_start As Long
         Dim t_end As Long
-        Dim end_start As Long
         Setup.Data_Rd_Successful = False
         t_start = Now.Ticks
         While Setup.Data_Rd_Successful = False
@@ -311,11 +310,10 @@ loop_exit:
             ' Data_Rd_Successful.
             Application.DoEvents()
             t_end = Now.Ticks
-            end_start = t_end - t_start
             ' Now.Ticks counts 100 ns units, so 0.0001 * ticks is milliseconds and the wait ends
             ' after 300 ms. On timeout the flag is forced True, and Data_Array keeps whatever it
             ' held before.
-            If (0.0001 * (Math.Abs(t_end - t_start))) > 300 Then
+            If (0.0001 * (Math.Abs(t_end - t_start))) > Setup.LoopTimeExitConfig Then
                 Setup.Data_Rd_Successful = True
             End If
         End While

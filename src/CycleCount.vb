@@ -192,7 +192,7 @@ Public Class CycleCount
     ''' </summary>
     Private Sub Wait_For_Result()
         Dim start, endStamp As Long
-        Dim err As Double
+        Dim elapsed As Double
 
 
         Setup.Data_Rd_Successful = False
@@ -205,8 +205,8 @@ Public Class CycleCount
             endStamp = Now.Ticks
             ' Ticks are 100 ns each, so ticks times 0.0001 gives milliseconds. For example,
             ' 3,000,000 ticks is 300 ms, which is the timeout.
-            err = 100 * 0.000001 * Math.Abs(endStamp - start)  'Convert ticks to ms
-            If err > 300 Then    'Timeout at 300ms
+            elapsed = 100 * 0.000001 * Math.Abs(endStamp - start)  'Convert ticks to ms
+            If elapsed > LoopTimeExitConfig Then    'Timeout at 300ms
                 ' A timeout sets the same flag as a reply and leaves Setup.Data_Array empty, so
                 ' no earlier reply is taken for this one.
                 Setup.Data_Rd_Successful = True

@@ -137,7 +137,7 @@ Public Class DisplayCycleCount
             ' Ticks are 100 ns, so 0.0001 * ticks gives milliseconds. For example, 3,000,000 ticks
             ' is 300 ms, which is the cap. Past the cap the flag is forced True and Data_Array is
             ' emptied, so the caller finds no counts.
-            If 0.0001 * Math.Abs(t2 - t1) > 300 Then
+            If 0.0001 * Math.Abs(t2 - t1) > LoopTimeExitConfig Then
                 Data_Rd_Successful = True
                 Data_Array = ""
             End If

@@ -106,7 +106,7 @@ Public Class Firmware_Revision
                         Else
                             Data_Array = ""
                             ' Byte 0 is skipped, and bytes 1 to 64 become 64 characters.
-                            For x = 1 To 64
+                            For x = 1 To BufferInSize
                                 Data_Array = Data_Array & Chr(BufferIn(x))
                             Next
                             Exit For
@@ -127,22 +127,20 @@ Public Class Firmware_Revision
     'Function to wait for the command to be successfully written into the device
     '*****************************************************************************    
     Private Sub Wait_For_Result()
-        Dim N_OW As Long
-        Dim N_OW_Minus As Long
-        Dim difference As Long
-        Dim Number As Double
+        Dim Start_Time As Long
+        Dim End_Time As Long
+        Dim Elapsed_ms As Double
         Data_Rd_Successful = False
-        N_OW = Now.Ticks
+        Start_Time = Now.Ticks
         While Data_Rd_Successful = False
             ' DoEvents keeps the form responsive while the loop waits for the 300 ms limit or for
             ' Data_Rd_Successful to be set.
             System.Windows.Forms.Application.DoEvents()
-            N_OW_Minus = Now.Ticks
-            difference = N_OW_Minus - N_OW
+            End_Time = Now.Ticks
             ' A tick is 100 ns, so multiplying by 0.0001 gives milliseconds. For example,
             ' 3,000,000 ticks is 300 ms.
-            Number = Math.Abs((difference * 0.0001))
-            If Number > 300 Then
+            Elapsed_ms = Math.Abs(((End_Time - Start_Time) * 0.0001))
+            If Elapsed_ms > LoopTimeExitConfig Then
                 Data_Rd_Successful = True
             End If
         End While

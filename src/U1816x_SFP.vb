@@ -390,7 +390,7 @@ Public Class U1816x_SFP
 
             Data_Array = ""
 
-            For x = 1 To 64
+            For x = 1 To BufferInSize
                 ch = BufferIn(x)
                 Data_Array = Data_Array & Chr(ch)
             Next x
@@ -469,7 +469,6 @@ Public Class U1816x_SFP
 
         Dim Start_Time As Long
         Dim End_Time As Long
-        Dim Diff_Time As Long
 
         Data_Rd_Successful = False
         Start_Time = Now().Ticks
@@ -479,10 +478,9 @@ Public Class U1816x_SFP
             ' could arrive before the timeout. It also lets queued clicks run inside this loop.
             Application.DoEvents()
             End_Time = Now().Ticks
-            Diff_Time = End_Time - Start_Time
 
             ' Abs counts a backwards clock change as elapsed time too, so the loop still ends.
-            If (System.Math.Abs(End_Time - Start_Time) * 0.0001) > 300.0 Then
+            If (System.Math.Abs(End_Time - Start_Time) * 0.0001) > LoopTimeExitConfig Then
                 Data_Rd_Successful = True
             End If
 

@@ -244,21 +244,21 @@ Partial Public Class UserDefinedSeq
         DataGridView1.Rows.Add(row)
     End Sub
     Private Sub Wait_For_Result()
-        Dim temp1 As Long
-        Dim temp2 As Long
+        Dim t_start As Long
+        Dim t_end As Long
         ' Cleared first so a result from an earlier read does not end the wait at once.
         Setup.Data_Rd_Successful = False
-        temp1 = Now.Ticks
+        t_start = Now.Ticks
         Do Until Setup.Data_Rd_Successful = True
             ' DoEvents lets the handler that sets Data_Rd_Successful run. Any other queued window
             ' events, including button clicks, also run inside this loop.
             Application.DoEvents()
-            temp2 = Now.Ticks
+            t_end = Now.Ticks
             ' Ticks are 100 ns, so 0.0001 * ticks is milliseconds. The wait gives up after 300 ms
             ' (3,000,000 ticks). On timeout the flag is forced to True, so it is always True on
             ' return and does not show whether a result arrived; Data_Array is emptied, so no
             ' earlier reply is read as this one.
-            If (0.0001 * Math.Abs(temp2 - temp1) > 300) Then
+            If (0.0001 * Math.Abs(t_end - t_start) > Setup.LoopTimeExitConfig) Then
                 Setup.Data_Rd_Successful = True
                 Setup.Data_Array = ""
             End If
