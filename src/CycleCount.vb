@@ -26,16 +26,16 @@ Public Class CycleCount
 
     Private Sub CycleCount_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim Mini As Integer
+        Dim Item As Integer
 
         Dim DeviceItem As String
         Dim ProductName As String
-        Dim SerialNUmber As String
+        Dim SerialNumber As String
 
         ' The buffers are filled to the 64 characters passed as capacity to the name and serial
         ' calls.
         ProductName = New String(" ", 64)
-        SerialNUmber = New String(" ", 64)
+        SerialNumber = New String(" ", 64)
 
         Setup.HID_select = False
 
@@ -46,12 +46,12 @@ Public Class CycleCount
             counter = 0
         Else
             counter = 0
-            For Mini = 0 To HIDDLLInterface.hidGetItemCount - 1
+            For Item = 0 To HIDDLLInterface.hidGetItemCount - 1
                 ' Setup.DeviceHandle is shared state. Write_uController takes no handle argument,
                 ' so the handle must be set to the target unit before writing.
-                Setup.DeviceHandle = HIDDLLInterface.hidGetItem(Mini)
+                Setup.DeviceHandle = HIDDLLInterface.hidGetItem(Item)
                 HIDDLLInterface.hidGetProductName(Setup.DeviceHandle, ProductName, 64)
-                HIDDLLInterface.hidGetSerialNumber(Setup.DeviceHandle, SerialNUmber, 64)
+                HIDDLLInterface.hidGetSerialNumber(Setup.DeviceHandle, SerialNumber, 64)
 
                 ' The vendor ID may be either the old or the new value. The product ID must match
                 ' as well, and the model name is checked after that.
@@ -62,7 +62,7 @@ Public Class CycleCount
                     ' The hidden labels hold the current unit's names while its display text is
                     ' built.
                     LabelPN.Text = ProductName
-                    LabelSN.Text = SerialNUmber
+                    LabelSN.Text = SerialNumber
 
                     If LabelSN.Text = "" Then
                         DeviceItem = Trim(LabelPN.Text)
@@ -224,26 +224,26 @@ Public Class CycleCount
     ''' reply. If no unit matches, nothing is sent and the caller gets no signal.
     ''' </summary>
     Private Sub EraseCycleCount(ByVal serialNo As String, ByVal command As String)
-        Dim Mini As Integer
+        Dim Item As Integer
         Dim DeviceItem As String
         Dim ProductName As String
-        Dim SerialNUmber As String
+        Dim SerialNumber As String
 
         ProductName = New String(" ", 64)
-        SerialNUmber = New String(" ", 64)
+        SerialNumber = New String(" ", 64)
 
         If HIDDLLInterface.hidGetItemCount <> 0 Then
 
-            For Mini = 0 To HIDDLLInterface.hidGetItemCount - 1
-                Setup.DeviceHandle = HIDDLLInterface.hidGetItem(Mini)
+            For Item = 0 To HIDDLLInterface.hidGetItemCount - 1
+                Setup.DeviceHandle = HIDDLLInterface.hidGetItem(Item)
                 HIDDLLInterface.hidGetProductName(Setup.DeviceHandle, ProductName, 64)
-                HIDDLLInterface.hidGetSerialNumber(Setup.DeviceHandle, SerialNUmber, 64)
+                HIDDLLInterface.hidGetSerialNumber(Setup.DeviceHandle, SerialNumber, 64)
 
                 LabelPN.Visible = True
                 LabelSN.Visible = True
 
                 LabelPN.Text = ProductName
-                LabelSN.Text = SerialNUmber
+                LabelSN.Text = SerialNumber
 
                 If (HIDDLLInterface.hidGetVendorID(Setup.DeviceHandle) = Setup.VID_OLD Or HIDDLLInterface.hidGetVendorID(Setup.DeviceHandle) = Setup.VID_NEW) And HIDDLLInterface.hidGetProductID(Setup.DeviceHandle) = Setup.PID Then
                     If (LabelPN.Text = "U1816A" Or LabelPN.Text = "U1816C" Or LabelPN.Text = "U1816E" Or LabelPN.Text = "U1816F" Or LabelPN.Text = "U1816CS40") Then
@@ -296,29 +296,29 @@ Public Class CycleCount
     ''' string was not produced by this call.
     ''' </summary>
     Private Function ReadCycleCount(ByVal serialNo As String, ByVal Command As String) As String
-        Dim Mini As Integer
+        Dim Item As Integer
         Dim DeviceItem As String
         Dim ProductName As String
-        Dim SerialNUmber As String
+        Dim SerialNumber As String
 
         ProductName = New String(" ", 64)
-        SerialNUmber = New String(" ", 64)
+        SerialNumber = New String(" ", 64)
         ' Found is reset on every call, so after two reads in a row it reflects only the second
         ' read.
         Found = 0
 
         If HIDDLLInterface.hidGetItemCount <> 0 Then
 
-            For Mini = 0 To HIDDLLInterface.hidGetItemCount - 1
-                Setup.DeviceHandle = HIDDLLInterface.hidGetItem(Mini)
+            For Item = 0 To HIDDLLInterface.hidGetItemCount - 1
+                Setup.DeviceHandle = HIDDLLInterface.hidGetItem(Item)
                 HIDDLLInterface.hidGetProductName(Setup.DeviceHandle, ProductName, 64)
-                HIDDLLInterface.hidGetSerialNumber(Setup.DeviceHandle, SerialNUmber, 64)
+                HIDDLLInterface.hidGetSerialNumber(Setup.DeviceHandle, SerialNumber, 64)
 
                 LabelPN.Visible = True
                 LabelSN.Visible = True
 
                 LabelPN.Text = ProductName
-                LabelSN.Text = SerialNUmber
+                LabelSN.Text = SerialNumber
 
                 If (HIDDLLInterface.hidGetVendorID(Setup.DeviceHandle) = Setup.VID_OLD Or HIDDLLInterface.hidGetVendorID(Setup.DeviceHandle) = Setup.VID_NEW) And HIDDLLInterface.hidGetProductID(Setup.DeviceHandle) = Setup.PID Then
                     If (LabelPN.Text = "U1816A" Or LabelPN.Text = "U1816C" Or LabelPN.Text = "U1816E" Or LabelPN.Text = "U1816F" Or LabelPN.Text = "U1816CS40") Then

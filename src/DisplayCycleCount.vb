@@ -36,12 +36,12 @@ Public Class DisplayCycleCount
                     LabelSN.Visible = True
                     LabelPN.Text = product
                     LabelSN.Text = serial_no
-                    Dim widthString As String
+                    Dim DeviceItem As String
                     ' With no serial number, the title is the trimmed product name alone.
                     If LabelSN.Text = "" Then
-                        widthString = Trim(LabelPN.Text)
+                        DeviceItem = Trim(LabelPN.Text)
                     Else
-                        widthString = Trim(LabelPN.Text + " (" + "S" + "/" + "N" + ": " + LabelSN.Text + ")")
+                        DeviceItem = Trim(LabelPN.Text + " (S/N: " + LabelSN.Text + ")")
                     End If
                     LabelPN.Visible = False
                     LabelSN.Visible = False
@@ -75,7 +75,7 @@ Public Class DisplayCycleCount
                             Select Case counter
                                 Case 0
                                     GroupBox1.Visible = True
-                                    GroupBox1.Text = widthString
+                                    GroupBox1.Text = DeviceItem
                                     ListView1.Items.Add(item11)
                                     ListView1.Items.Add(item12)
                                     ListView1.Items.Add(item13)
@@ -87,7 +87,7 @@ Public Class DisplayCycleCount
                                     Me.Size = New System.Drawing.Size(Me.Size.Width, 242)
                                 Case 1
                                     GroupBox2.Visible = True
-                                    GroupBox2.Text = widthString
+                                    GroupBox2.Text = DeviceItem
                                     ListView2.Items.Add(item11)
                                     ListView2.Items.Add(item12)
                                     ListView2.Items.Add(item13)
@@ -97,7 +97,7 @@ Public Class DisplayCycleCount
                                     Me.Size = New System.Drawing.Size(Me.Size.Width, 435)
                                 Case 2
                                     GroupBox3.Visible = True
-                                    GroupBox3.Text = widthString
+                                    GroupBox3.Text = DeviceItem
                                     ListView3.Items.Add(item11)
                                     ListView3.Items.Add(item12)
                                     ListView3.Items.Add(item13)
@@ -107,7 +107,7 @@ Public Class DisplayCycleCount
                                     Me.Size = New System.Drawing.Size(Me.Size.Width, 632)
                                 Case 3
                                     GroupBox4.Visible = True
-                                    GroupBox4.Text = widthString
+                                    GroupBox4.Text = DeviceItem
                                     ListView4.Items.Add(item11)
                                     ListView4.Items.Add(item12)
                                     ListView4.Items.Add(item13)

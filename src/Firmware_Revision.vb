@@ -5,16 +5,16 @@
 Public Class Firmware_Revision
     Private Sub Firmware_Revision_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim i, x, j, m As Integer
-        Dim DeviceItems_Sn_Old As String
-        Dim Temp As Integer = 0
+        Dim DeviceItem_Sn As String
+        Dim Row As Integer = 0
         Dim DeviceString As String = New String(" ", 64)
         Dim SerialNumberString As String = New String(" ", 64)
         Dim DeviceSerialNumber_List As New ArrayList
-        Dim DeviceHandle_List As New ArrayList
-        Dim SerialNoback As String
+        Dim Revision_List As New ArrayList
+        Dim Revision As String
         Dim s_x As Integer
         ' A device is listed only if it has the old or new vendor ID, the product ID and one of
-        ' the listed product names. Each match runs a second full scan in GetDeviceHandleB.
+        ' the listed product names. Each match runs a second full scan in GetFirmwareRevision.
         If hidGetItemCount() <> 0 Then
             For j = 0 To hidGetItemCount - 1
                 DeviceHandle = hidGetItem(j)
@@ -26,12 +26,12 @@ Public Class Firmware_Revision
                     If LabelPN.Text = "U1816A" Or LabelPN.Text = "U1816C" Or LabelPN.Text = "U1816E" Or LabelPN.Text = "U1816F" Or LabelPN.Text = "U1816CS40" Then
                         ' Trim drops the leading space and any trailing spaces, so a serial of
                         ' 1234 becomes "S/N: 1234".
-                        DeviceItems_Sn_Old = Trim(" S/N: " & SerialNumberString)
-                        DeviceSerialNumber_List.Add(DeviceItems_Sn_Old)
-                        SerialNoback = GetDeviceHandleB(DeviceItems_Sn_Old)
-                        ' Both lists grow together, so the same index Temp pairs a serial with its
+                        DeviceItem_Sn = Trim(" S/N: " & SerialNumberString)
+                        DeviceSerialNumber_List.Add(DeviceItem_Sn)
+                        Revision = GetFirmwareRevision(DeviceItem_Sn)
+                        ' Both lists grow together, so the same index Row pairs a serial with its
                         ' revision below.
-                        DeviceHandle_List.Add(SerialNoback)
+                        Revision_List.Add(Revision)
                     End If
                 End If
                 Me.LabelPN.Visible = False
@@ -57,7 +57,7 @@ Public Class Firmware_Revision
             newLabelA.TextAlign = ContentAlignment.MiddleCenter
 
             newLabelB.Location = New System.Drawing.Point(m, s_x)
-            newLabelB.Text = DeviceHandle_List.Item(Temp)
+            newLabelB.Text = Revision_List.Item(Row)
             newLabelB.BackColor = System.Drawing.Color.LightSteelBlue
             newLabelB.ForeColor = System.Drawing.Color.Black
             newLabelB.Size = New System.Drawing.Size(120, 20)
@@ -67,17 +67,17 @@ Public Class Firmware_Revision
             Me.Panel1.Controls.Add(newLabelB)
             i = i + 40
             s_x = s_x + 40
-            Temp = Temp + 1
+            Row = Row + 1
         Next
 
     End Sub
     '*****************************************************************************************************************
     ' This function reads the firmware revision of the device with the given serial number
     '*****************************************************************************************************************
-    Private Function GetDeviceHandleB(ByVal User_Input As String) As String
+    Private Function GetFirmwareRevision(ByVal User_Input As String) As String
         Dim i As Integer
         Dim x As Integer
-        Dim DeviceItems_Sn_Old As String
+        Dim DeviceItem_Sn As String
         Dim DeviceString As String = New String(" ", 64)
         Dim SerialNumberString As String = New String(" ", 64)
 
@@ -90,11 +90,11 @@ Public Class Firmware_Revision
             LabelPN.Text = DeviceString
             If (hidGetVendorID(DeviceHandle) = VID_OLD Or hidGetVendorID(DeviceHandle) = VID_NEW) And hidGetProductID(DeviceHandle) = PID Then
                 If LabelPN.Text = "U1816A" Or LabelPN.Text = "U1816C" Or LabelPN.Text = "U1816E" Or LabelPN.Text = "U1816F" Or LabelPN.Text = "U1816CS40" Then
-                    DeviceItems_Sn_Old = Trim(" S/N: " & SerialNumberString)
+                    DeviceItem_Sn = Trim(" S/N: " & SerialNumberString)
 
                     ' Requiring containment and equal length means only an exact serial string
                     ' sends the query.
-                    If InStr(User_Input, DeviceItems_Sn_Old) <> 0 AndAlso Len(User_Input) = Len(DeviceItems_Sn_Old) Then
+                    If InStr(User_Input, DeviceItem_Sn) <> 0 AndAlso Len(User_Input) = Len(DeviceItem_Sn) Then
                         ' Read notification is turned on before the query is written, and the wait
                         ' runs before hidRead.
                         hidSetReadNotify(DeviceHandle, True)

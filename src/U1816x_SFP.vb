@@ -175,11 +175,11 @@ Public Class U1816x_SFP
                         Label3.Visible = True
                         Label2.Text = ProductString
                         Label3.Text = SerialNumString
-                        Dim tmp As String
+                        Dim DeviceItem As String
                         If Label3.Text = "" Then
-                            tmp = Trim(Label2.Text)
+                            DeviceItem = Trim(Label2.Text)
                         Else
-                            tmp = Trim(Label2.Text & " (S/N: " & Label3.Text & ")")
+                            DeviceItem = Trim(Label2.Text & " (S/N: " & Label3.Text & ")")
                         End If
                         Label2.Visible = False
                         Label3.Visible = False
@@ -206,7 +206,7 @@ Public Class U1816x_SFP
 
                             ' GetDeviceHandle later matches this display string exactly, so a
                             ' change to its format here must also be made there.
-                            elhost(counter).SerialNumber = tmp
+                            elhost(counter).SerialNumber = DeviceItem
 
                             counter = counter + 1
 
@@ -413,7 +413,7 @@ Public Class U1816x_SFP
         Dim Item As Integer
         Dim ProductString = New String(" "c, 64)
         Dim SerialNumString = New String(" "c, 64)
-        Dim Device_Handle_Array As String
+        Dim DeviceItem As String
 
         '------------- To find all the devices available --------------
         If hidGetItemCount() = 0 Then
@@ -432,17 +432,17 @@ Public Class U1816x_SFP
                 Label3.Text = SerialNumString
 
                 If Label3.Text = "" Then
-                    Device_Handle_Array = Trim(Label2.Text)
+                    DeviceItem = Trim(Label2.Text)
                 Else
-                    Device_Handle_Array = Trim(Label2.Text & " (S/N: " & Label3.Text & ")")
+                    DeviceItem = Trim(Label2.Text & " (S/N: " & Label3.Text & ")")
                 End If
                 Label2.Visible = False
                 Label3.Visible = False
 
                 '------
 
-                If InStr(User_Input, Device_Handle_Array) > 0 Then
-                    If Len(User_Input) = Len(Device_Handle_Array) Then
+                If InStr(User_Input, DeviceItem) > 0 Then
+                    If Len(User_Input) = Len(DeviceItem) Then
                         ' Read notification is turned on for the matched device so that its
                         ' replies reach OnRead.
                         hidSetReadNotify(DeviceHandle, True)
@@ -696,9 +696,9 @@ Public Class U1816x_SFP
     End Sub
 
     Private Sub DriverCallLogToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DriverCallLogToolStripMenuItem.Click
-        Dim tmp As DriverCallLog
-        tmp = New DriverCallLog
-        tmp.ShowDialog(Me)
+        Dim CallLog As DriverCallLog
+        CallLog = New DriverCallLog
+        CallLog.ShowDialog(Me)
     End Sub
 
     Private Sub HelpToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpToolStripMenuItem1.Click

@@ -41,7 +41,7 @@ Partial Public Class UserDefinedSeq
         Dim total_devices As Integer
         Dim r_device As String
         Dim s_device As String
-        Dim DetectedStr1 As String = ""
+        Dim DeviceItem As String = ""
 
         ' Simulation shows exactly one unit, and list1 and counterActual are set to match it.
         If Setup.Simulation = True Then
@@ -85,9 +85,9 @@ Partial Public Class UserDefinedSeq
                         ' With a blank serial the entry is the product name alone; otherwise, for
                         ' example, "U1816C (S/N: ABC)".
                         If LabelSN.Text = "" Then
-                            DetectedStr1 = Trim(LabelPN.Text)
+                            DeviceItem = Trim(LabelPN.Text)
                         Else
-                            DetectedStr1 = Trim(LabelPN.Text & " (S/N: " & LabelSN.Text & ")")
+                            DeviceItem = Trim(LabelPN.Text & " (S/N: " & LabelSN.Text & ")")
                         End If
                         ' The labels serve only to build the string and are hidden again.
                         LabelPN.Visible = False
@@ -112,7 +112,7 @@ Partial Public Class UserDefinedSeq
 
                             ' counterActual still holds this unit's slot. It is raised only after
                             ' both path queries, so all of them target the same host.
-                            elhost(counterActual).SerialNumber = DetectedStr1
+                            elhost(counterActual).SerialNumber = DeviceItem
 
                             ' Fetch Path 1 switches' status
                             Setup.Write_uController("SYST:RFPATH 1?")
@@ -172,7 +172,7 @@ Partial Public Class UserDefinedSeq
                             counterActual = counterActual + 1
                             ' list1 gets the entries in slot order, so list1(i) describes
                             ' elhost(i).
-                            list1.Add(DetectedStr1)
+                            list1.Add(DeviceItem)
                         End If
                     End If
                 Next

@@ -706,7 +706,7 @@ Partial Public Class UserDefinedSeq
         Dim j As Integer
         Dim ProductString As String
         Dim SerialString As String
-        Dim ProductStringTrim As String
+        Dim DeviceItem As String
 
         ' Both buffers are 64 characters, matching the length passed to the hid calls.
         ProductString = New String(" "c, 64)
@@ -730,9 +730,9 @@ Partial Public Class UserDefinedSeq
 
                 If SNLabel.Text = "" Then
 
-                    ProductStringTrim = Trim(PNLabel.Text)
+                    DeviceItem = Trim(PNLabel.Text)
                 Else
-                    ProductStringTrim = Trim(PNLabel.Text + " (S/N: " + SNLabel.Text + ")")
+                    DeviceItem = Trim(PNLabel.Text + " (S/N: " + SNLabel.Text + ")")
                 End If
 
 
@@ -741,8 +741,8 @@ Partial Public Class UserDefinedSeq
 
                 ' InStr > 0 together with equal length amounts to an exact match. A User_Input
                 ' that contains the key plus extra text is rejected.
-                If InStr(User_Input, ProductStringTrim) > 0 Then
-                    If Len(User_Input) = Len(ProductStringTrim) Then
+                If InStr(User_Input, DeviceItem) > 0 Then
+                    If Len(User_Input) = Len(DeviceItem) Then
                         ' Read notification is enabled only on the matching device.
                         hidSetReadNotify(DeviceHandle, True)
 

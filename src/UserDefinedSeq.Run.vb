@@ -311,7 +311,7 @@ Private Sub PictureBox_Refresh_Click(ByVal sender As System.Object, ByVal e As S
         Dim Item As Integer
         'Buffer for Product String 
         Dim Product_String As String
-        Dim Temp_array As String
+        Dim DeviceItem As String
         Dim Switch_Index As Integer
         Dim i As Integer
         Dim DGVComboBoxColumn1, DGVComboBoxColumn2 As DataGridViewComboBoxColumn
@@ -344,9 +344,9 @@ Private Sub PictureBox_Refresh_Click(ByVal sender As System.Object, ByVal e As S
                         LabelPN.Text = Product_String
                         LabelSN.Text = Manu_String
                         If LabelSN.Text = "" Then
-                            Temp_array = Trim(LabelPN.Text)
+                            DeviceItem = Trim(LabelPN.Text)
                         Else
-                            Temp_array = Trim((LabelPN.Text + " (S/N: " + LabelSN.Text + ")"))
+                            DeviceItem = Trim((LabelPN.Text + " (S/N: " + LabelSN.Text + ")"))
                         End If
                         LabelPN.Visible = False
                         LabelSN.Visible = False
@@ -354,7 +354,7 @@ Private Sub PictureBox_Refresh_Click(ByVal sender As System.Object, ByVal e As S
                             ' At most four units are taken, one per ElementHost. A unit already in
                             ' list1 is not added again; only its drawn switch positions are read
                             ' again.
-                            If list1.Contains(Temp_array) = False And counterActual < 4 Then
+                            If list1.Contains(DeviceItem) = False And counterActual < 4 Then
                                 Select Case counterActual
                                     Case 0
                                         Me.ElementHost1.Visible = True
@@ -370,7 +370,7 @@ Private Sub PictureBox_Refresh_Click(ByVal sender As System.Object, ByVal e As S
                                 ' product name alone when no serial is returned. It is stored in
                                 ' elhost, list1 and the ListView header, and the run loop finds
                                 ' units by comparing them.
-                                elhost(counterActual).SerialNumber = Temp_array
+                                elhost(counterActual).SerialNumber = DeviceItem
                                 ' The drawing is cleared first, so any reply other than "0" to "6"
                                 ' leaves that switch shown as open.
                                 elhost(counterActual).DisconnectAll1()
@@ -420,11 +420,11 @@ Private Sub PictureBox_Refresh_Click(ByVal sender As System.Object, ByVal e As S
                                 End If
                                 Me.Path_update.Visible = False
                                 counterActual = counterActual + 1
-                                list1.Add(Temp_array)
+                                list1.Add(DeviceItem)
                                 ' The column is inserted after the increment, so unit k gets
                                 ' ListView column k + 1 (2 to 5). The run loop depends on this
                                 ' position.
-                                Me.ListView1.Columns.Insert(counterActual + 1, Temp_array, 40, System.Windows.Forms.HorizontalAlignment.Center)
+                                Me.ListView1.Columns.Insert(counterActual + 1, DeviceItem, 40, System.Windows.Forms.HorizontalAlignment.Center)
                                 DGVComboBoxColumn1 = New DataGridViewComboBoxColumn()
                                 DGVComboBoxColumn2 = New DataGridViewComboBoxColumn()
 
@@ -557,10 +557,10 @@ Private Sub PictureBox_Refresh_Click(ByVal sender As System.Object, ByVal e As S
                                     Next
                                 End If
                                 RearrangeTable()
-                            ElseIf list1.Contains(Temp_array) = True Then   'if list contain the Serial number then only skew the port selection
+                            ElseIf list1.Contains(DeviceItem) = True Then   'if list contain the Serial number then only skew the port selection
                                 ' list1 and elhost grow together in the same order, so a unit's
                                 ' index in list1 is its index in elhost.
-                                Switch_Index = list1.IndexOf(Temp_array)
+                                Switch_Index = list1.IndexOf(DeviceItem)
                                 elhost(Switch_Index).DisconnectAll1()
                                 elhost(Switch_Index).DisconnectAll2()
                                 hidSetReadNotify(DeviceHandle, True)

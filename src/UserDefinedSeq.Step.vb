@@ -196,20 +196,20 @@ Partial Public Class UserDefinedSeq
             If ((hidGetVendorID(DeviceHandle) = VID_OLD Or hidGetVendorID(DeviceHandle) = VID_NEW) And hidGetProductID(DeviceHandle) = PID) And ((LabelPN.Text = "U1816A") Or (LabelPN.Text = "U1816C") Or (LabelPN.Text = "U1816E") Or (LabelPN.Text = "U1816F") Or (LabelPN.Text = "U1816CS40")) Then
                 '-------------------------Update the Serial Number-----------------------
                 LabelSN.Text = resultSNO
-                Dim tmpstring As String
+                Dim DeviceItem As String
 
                 ' add the switch SER NO next to the primary PN
                 If LabelSN.Text = "" Then
                     ' A device without a serial number matches on its bare product name, e.g.
                     ' "U1816A".
-                    tmpstring = Trim(LabelPN.Text)
+                    DeviceItem = Trim(LabelPN.Text)
                 Else
-                    tmpstring = Trim(LabelPN.Text & " (S/N: " & LabelSN.Text & ")")
+                    DeviceItem = Trim(LabelPN.Text & " (S/N: " & LabelSN.Text & ")")
                 End If
 
                 ' InStr finds the text and the equal length leaves only an exact match. A header
                 ' that merely contains the text, such as "X U1816A", is rejected.
-                If (InStr(serialNo, tmpstring)) <> 0 AndAlso Len(serialNo) = Len(tmpstring) Then
+                If (InStr(serialNo, DeviceItem)) <> 0 AndAlso Len(serialNo) = Len(DeviceItem) Then
                     ' This is turned on before the command is written, not after.
                     hidSetReadNotify(DeviceHandle, True)
                     txt_UserInput.Text = Command
@@ -262,16 +262,16 @@ Partial Public Class UserDefinedSeq
             LabelPN.Text = resultProduct
             If ((hidGetVendorID(DeviceHandle) = VID_OLD Or hidGetVendorID(DeviceHandle) = VID_NEW) And hidGetProductID(DeviceHandle) = PID) And ((LabelPN.Text = "U1816A") Or (LabelPN.Text = "U1816C") Or (LabelPN.Text = "U1816E") Or (LabelPN.Text = "U1816F") Or (LabelPN.Text = "U1816CS40")) Then
                 LabelSN.Text = resultSNO
-                Dim tmpstring As String
+                Dim DeviceItem As String
 
                 ' add the switch SER NO next to the primary PN
                 If LabelSN.Text = "" Then
-                    tmpstring = Trim(LabelPN.Text)
+                    DeviceItem = Trim(LabelPN.Text)
                 Else
-                    tmpstring = Trim(LabelPN.Text & " (S/N: " & LabelSN.Text & ")")
+                    DeviceItem = Trim(LabelPN.Text & " (S/N: " & LabelSN.Text & ")")
                 End If
 
-                If (InStr(serialNo, tmpstring)) <> 0 AndAlso Len(serialNo) = Len(tmpstring) Then
+                If (InStr(serialNo, DeviceItem)) <> 0 AndAlso Len(serialNo) = Len(DeviceItem) Then
                     Found = 1
                     Exit For
                 Else
