@@ -71,19 +71,17 @@ Public Class Connect_To_U1810x
                 Dim s_input_model As String
                 Dim idx_begin As Integer
 
-                Dim triggered_found As Boolean
-
                 Dim find_model_stat As Boolean
                 Setup.found_device = False
                 Setup.AutoMode = True
                 ConnectToHID(Me)
-                Setup.FileName = "QueryData.txt"
+                Setup.FileName = Setup.write_file_name
                 Setup.FileNamePath = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\" & "Agilent U1816x" & "\" & Setup.FileName
                 Call CloseTxt(Setup.FileName) ' close file if it is opened by other module.
                 ' FileExists is False for a folder, so this always runs. CreateDirectory leaves an
                 ' existing folder as it is.
                 If Not My.Computer.FileSystem.FileExists(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\" & "Agilent U1816x") Then
-                    Dim di As IO.DirectoryInfo = IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\" & "Agilent U1816x")
+                    IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\" & "Agilent U1816x")
                 End If
 
                 ' display connected switches
@@ -91,12 +89,10 @@ Public Class Connect_To_U1810x
                 If InStr(1, UCase(Trim(Setup.Command_Input)) & " ", s_input_model) = 1 Then
                     find_model_stat = False
 
-                    triggered_found = False
                     ' Collapses runs of spaces so that Split puts the model at index 1: "LIST   X"
                     ' gives {"LIST", "X"}.
                     While (InStr(Setup.Command_Input, "  ") > 0)
                         Setup.Command_Input = Replace(Setup.Command_Input, "  ", " ")
-                        triggered_found = True
                     End While
                     s_input_split = Split(Setup.Command_Input, " ")
                     If s_input_split.Length > 1 Then
@@ -146,11 +142,8 @@ Public Class Connect_To_U1810x
                     End If
 
 
-                    Dim multi_space_HID As Boolean = False
-
                     While (InStr(Setup.AutoMode_HID, "  ") > 0)
                         Setup.AutoMode_HID = Replace(Setup.AutoMode_HID, "  ", " ")
-                        multi_space_HID = True
                     End While
 
                 End If
@@ -226,19 +219,18 @@ Public Class Connect_To_U1810x
 
         Dim HIDName As New String(" ", 64)
         Dim SerialNum As New String(" ", 64)
-        Dim id_temp As New String(" ", 64)
 
         Dim local_usb_model_sn As String
         If hidGetItemCount() <> 0 Then
             For i = 0 To hidGetItemCount() - 1
                 Setup.DeviceHandle = hidGetItem(i)
                 Call hidGetProductName(Setup.DeviceHandle, HIDName, 64)
-                Call hidGetSerialNumber(Setup.DeviceHandle, id_temp, 64)
+                Call hidGetSerialNumber(Setup.DeviceHandle, SerialNum, 64)
 
                 Me.Label2.Visible = True
                 Me.Label3.Visible = True
                 Me.Label2.Text = HIDName
-                Me.Label3.Text = id_temp
+                Me.Label3.Text = SerialNum
                 ' With an empty serial the " (S/N: ...)" suffix is left out. This format must
                 ' match the normalized text built at the top of Load.
                 If (Me.Label3.Text = "") Then
@@ -256,8 +248,7 @@ Public Class Connect_To_U1810x
                         GoTo loop_exit
                     End If
 
-                    Dim ret_stat As Boolean
-                    ret_stat = HIDDLLInterface.hidSetReadNotify(Setup.DeviceHandle, True)
+                    HIDDLLInterface.hidSetReadNotify(Setup.DeviceHandle, True)
                     ' found_device is only set in command-line mode.
                     If Setup.AutoMode = True Then Setup.found_device = True
                     Exit Sub
@@ -276,7 +267,7 @@ loop_exit:
         ' A "?" anywhere in the command marks it as a query.
         If InStr(1, Me.txt_UserInput.Text, "?") <> 0 Then
             Setup.query_stat = True
-            Call CloseTxt("QueryData.txt")
+            Call CloseTxt(Setup.write_file_name)
         End If
         Call Common_Func()
     End Sub
@@ -292,7 +283,7 @@ loop_exit:
             MessageBox.Show("Hardware Error")
         End If
         If Not My.Computer.FileSystem.FileExists(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\" & "Agilent U1816x") Then
-            Dim di As System.IO.DirectoryInfo = IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\" & "Agilent U1816x")
+            IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\" & "Agilent U1816x")
         End If
         Call CloseTxt(Setup.FileName)
         ' OpenMode.Output overwrites, so the file holds only the last reply.
@@ -327,7 +318,7 @@ loop_exit:
         Dim local_usb_model_sn As String
 
         Me.Visible = False
-        Setup.FileName = "QueryData.txt"
+        Setup.FileName = Setup.write_file_name
         Setup.FileNamePath = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\" & "Agilent U1816x" & "\" & Setup.FileName
         Call CloseTxt(Setup.FileName)
         ' The old file is deleted before appending, so the file lists only this run's matches and
@@ -335,7 +326,7 @@ loop_exit:
         If My.Computer.FileSystem.FileExists(Setup.FileNamePath) = True Then My.Computer.FileSystem.DeleteFile(Setup.FileNamePath)
 
         If Not My.Computer.FileSystem.FileExists(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\" & "Agilent U1816x") Then
-            Dim di As System.IO.DirectoryInfo = IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\" & "Agilent U1816x")
+            IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\" & "Agilent U1816x")
         End If
 
         FileOpen(7, Setup.FileNamePath, OpenMode.Append)

@@ -95,7 +95,7 @@ Public Class U1816x_SFP
         AddHandler elhost(3).Disconnect2, AddressOf Me.DisconnectAll2
 
         ' FileNamePath is where Common_Func writes each reply.
-        FileName = "QueryData.txt"
+        FileName = write_file_name
         FileNamePath = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\Agilent U1816x\" & FileName
         CloseTxt(FileName)
 
@@ -327,7 +327,7 @@ Public Class U1816x_SFP
         ' Any command containing "?" is treated as a query.
         If InStr(txt_UserInput.Text, "?") > 0 Then
             query_stat = True
-            CloseTxt("QueryData.txt")
+            CloseTxt(write_file_name)
         End If
         Common_Func()
     End Sub
