@@ -64,14 +64,14 @@ Partial Public Class UserDefinedSeq
             ' then a trailing blank. The availability loop below depends on this layout.
             Table1.Columns.Add("", 30, HorizontalAlignment.Center)
             Table1.Columns.Add("", colWidth, HorizontalAlignment.Center)
-            Dim j As String
-            For Each j In metricline
+            Dim serial As String
+            For Each serial In metricline
                 ' Only the first four serials are loaded. Later fields are ignored but still
                 ' narrow colWidth.
                 If i < 4 Then
 
-                    Table1.Columns.Add(j, colWidth, HorizontalAlignment.Center)
-                    list1.Add(j)
+                    Table1.Columns.Add(serial, colWidth, HorizontalAlignment.Center)
+                    list1.Add(serial)
                     If i = 0 Then
                         Instr1.Visible = True
                     ElseIf i = 1 Then
@@ -83,7 +83,7 @@ Partial Public Class UserDefinedSeq
                     End If
                     ' Control slot i takes serial i, so SP6TControl order follows the header
                     ' order.
-                    SP6TControl(i).SerialNumber = j
+                    SP6TControl(i).SerialNumber = serial
                     i = i + 1
                     counterActual += 1
                 End If

@@ -307,7 +307,7 @@ Partial Public Class UserDefinedSeq
 
 Private Sub PictureBox_Refresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox_Refresh.Click
         'Buffer for Serial Number String 
-        Dim Manu_String As String
+        Dim SerialNumber_String As String
         Dim Item As Integer
         'Buffer for Product String 
         Dim Product_String As String
@@ -323,7 +323,7 @@ Private Sub PictureBox_Refresh_Click(ByVal sender As System.Object, ByVal e As S
             Me.Enabled = False
             CheckSwitches()
             ' Both buffers are 64 characters, the same length passed to the HID name calls.
-            Manu_String = New String(" "c, 64)
+            SerialNumber_String = New String(" "c, 64)
             Product_String = New String(" "c, 64)
             ' With no HID items nothing is added, but the status still ends as Refresh-Done.
             If hidGetItemCount() = 0 Then
@@ -333,7 +333,7 @@ Private Sub PictureBox_Refresh_Click(ByVal sender As System.Object, ByVal e As S
                     DeviceHandle = hidGetItem(Item)
 
                     hidGetProductName(DeviceHandle, Product_String, 64)
-                    hidGetSerialNumber(DeviceHandle, Manu_String, 64)
+                    hidGetSerialNumber(DeviceHandle, SerialNumber_String, 64)
 
                     ' Either vendor ID is accepted, but the product ID must match, and the product
                     ' name must then be one of the models below.
@@ -342,7 +342,7 @@ Private Sub PictureBox_Refresh_Click(ByVal sender As System.Object, ByVal e As S
                         LabelPN.Visible = True
                         LabelSN.Visible = True
                         LabelPN.Text = Product_String
-                        LabelSN.Text = Manu_String
+                        LabelSN.Text = SerialNumber_String
                         If LabelSN.Text = "" Then
                             DeviceItem = Trim(LabelPN.Text)
                         Else
